@@ -72,7 +72,7 @@ Public Class frmMain
 
         ' Each slider move makes a new preview bitmap, so the previous one is released first.
         If Not SepiaImage Is Nothing Then SepiaImage.Dispose()
-        SepiaImage = New Bitmap(LoResImage.Width, LoResImage.Height, Imaging.PixelFormat.Format64bppArgb)
+        SepiaImage = New Bitmap(LoResImage.Width, LoResImage.Height, Imaging.PixelFormat.Format32bppArgb)
         currentAttributes.SetColorMatrix(mdlMisc.CreateSepiaMatrix(red * Brightness, green * Brightness, blue * Brightness))
 
         rc = New Rectangle(0, 0, LoResImage.Width, LoResImage.Height)
@@ -327,7 +327,7 @@ Public Class frmMain
 
         ' The full-size HiResImage is drawn here, not the preview, so the file keeps its original
         ' pixel dimensions.
-        SaveImage = New Bitmap(HiResImage.Width, HiResImage.Height, Imaging.PixelFormat.Format64bppArgb)
+        SaveImage = New Bitmap(HiResImage.Width, HiResImage.Height, Imaging.PixelFormat.Format32bppArgb)
         currentAttributes.SetColorMatrix(mdlMisc.CreateSepiaMatrix(red * Brightness, green * Brightness, blue * Brightness))
 
         rc = New Rectangle(0, 0, HiResImage.Width, HiResImage.Height)
@@ -389,7 +389,7 @@ ReStart:
         SaveFileDialog1.Filter = "JPG/JPEG|*.jpg;*.jpeg|GIF|*.gif"
         SaveFileDialog1.FilterIndex = 1
         SaveFileDialog1.Title = "Save as. . ."
-        SaveFileDialog1.InitialDirectory = mdlMisc.FolderFromFileName(OpenFileDialog1.FileName)
+        SaveFileDialog1.InitialDirectory = mdlMisc.FolderFromFileName(mdlGlobals.OpenFilename)
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
             If SaveFileDialog1.FileName.ToLower = mdlGlobals.OpenFilename.ToLower Then
                 ' Answering No reopens the dialog from a reset state instead of cancelling.
