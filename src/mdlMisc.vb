@@ -43,12 +43,13 @@ Module mdlMisc
     Public Sub AddWatermark(ByVal Image As Bitmap)
         ' The trial mark goes across the middle, in a font sized to the image's width, white over
         ' a black shadow so that it shows on light and dark photographs alike.
+        Const Mark As String = "Unregistered trial version"
         Dim Area As New RectangleF(0, 0, Image.Width, Image.Height)
         Using G As Graphics = Graphics.FromImage(Image), _
               F As New Font(FontFamily.GenericSansSerif, Math.Max(Image.Width \ 20, 8), FontStyle.Bold, GraphicsUnit.Pixel), _
               SF As New StringFormat With {.Alignment = StringAlignment.Center, .LineAlignment = StringAlignment.Center}
-            G.DrawString("Unregistered trial version", F, Brushes.Black, New RectangleF(2, 2, Area.Width, Area.Height), SF)
-            G.DrawString("Unregistered trial version", F, Brushes.White, Area, SF)
+            G.DrawString(Mark, F, Brushes.Black, New RectangleF(2, 2, Area.Width, Area.Height), SF)
+            G.DrawString(Mark, F, Brushes.White, Area, SF)
         End Using
     End Sub
 

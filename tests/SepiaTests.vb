@@ -141,12 +141,12 @@ Public Class SepiaTests
         ' A later Save writes to the last name without asking.
         File.Delete(Gif)
         Click(Main.SaveToolStripMenuItem)
-        For Each Written In {Saved(Jpg), Saved(Gif)}
+        For Each Expected In {(Jpg, ImageFormat.Jpeg), (Gif, ImageFormat.Gif)}
+            Dim Written = Saved(Expected.Item1)
+            Assert.Equal(Expected.Item2, Written.RawFormat)
             Assert.Equal(New Size(2000, 1500), Written.Size)
             AssertTonedAndWatermarked(Written)
         Next
-        Assert.Equal(ImageFormat.Jpeg, Saved(Jpg).RawFormat)
-        Assert.Equal(ImageFormat.Gif, Saved(Gif).RawFormat)
         Assert.Equal("Image Saved", Main.ToolStripStatusLabel1.Text)
     End Sub
 
