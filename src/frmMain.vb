@@ -79,6 +79,7 @@ Public Class frmMain
         G = Graphics.FromImage(SepiaImage)
         G.DrawImage(LoResImage, rc, 0, 0, LoResImage.Width, LoResImage.Height, GraphicsUnit.Pixel, currentAttributes)
         G.Dispose()
+        currentAttributes.Dispose()
         PictureBox1.Image = SepiaImage
 
     End Sub
@@ -195,7 +196,12 @@ Public Class frmMain
                 ' This lets the picture box appear before a possibly slow load.
                 Application.DoEvents()
 
+                Dim PreviousImage As Bitmap = HiResImage
                 HiResImage = mdlMisc.ImageFromFile(OpenFileDialog1.FileName)
+
+                ' The previous photo's bitmaps are released once the new one has loaded.
+                If Not LoResImage Is Nothing AndAlso Not LoResImage Is PreviousImage Then LoResImage.Dispose()
+                If Not PreviousImage Is Nothing Then PreviousImage.Dispose()
 
                 'Trial version? Add watermarks if necessary
                 If GetSetting("Sepia", "rg", "cd", "").ToLower <> mdlAppSettings.RegCode.ToString.ToLower Then
@@ -334,6 +340,7 @@ Public Class frmMain
         G = Graphics.FromImage(SaveImage)
         G.DrawImage(HiResImage, rc, 0, 0, HiResImage.Width, HiResImage.Height, GraphicsUnit.Pixel, currentAttributes)
         G.Dispose()
+        currentAttributes.Dispose()
 
         ' The format is chosen from the extension, case-insensitive. Only .jpg, .jpeg and .gif are
         ' written.
@@ -357,11 +364,16 @@ Public Class frmMain
 
         ElseIf mdlMisc.strRight(FileName.ToLower, 4) = ".gif" Then
             SaveImage.Save(FileName, ImageFormat.Gif)
+        Else
+            ' Nothing is written, so the name is neither shown as saved nor kept for Save.
+            SaveImage.Dispose()
+            ToolStripStatusLabel1.Text = "Image not saved: the name must end in .jpg, .jpeg or .gif"
+            Exit Sub
         End If
 
         SaveImage.Dispose()
 
-        mdlGlobals.SaveFilename = SaveFileDialog1.FileName
+        mdlGlobals.SaveFilename = FileName
         ToolStripStatusLabel1.Text = "Image Saved"
         Application.DoEvents()
         Me.Text = "Sepia - " & mdlMisc.NameOnlyFromFullPath(FileName)

@@ -183,6 +183,9 @@ Public Class SepiaTests
         Main.SaveImage(Path.Combine(Folder, "upper.JPEG"))
         Main.SaveImage(Path.Combine(Folder, "plain.gif"))
         Main.SaveImage(Path.Combine(Folder, "other.png"))
+        ' Another extension is not shown as saved, and Save keeps the last name written.
+        Assert.NotEqual("Image Saved", Main.ToolStripStatusLabel1.Text)
+        Assert.Equal(Path.Combine(Folder, "plain.gif"), mdlGlobals.SaveFilename)
         Assert.Equal(ImageFormat.Jpeg, Saved(Path.Combine(Folder, "upper.JPEG")).RawFormat)
         Assert.Equal(ImageFormat.Gif, Saved(Path.Combine(Folder, "plain.gif")).RawFormat)
         Assert.False(File.Exists(Path.Combine(Folder, "other.png")))
