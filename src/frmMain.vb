@@ -1,5 +1,4 @@
 Imports System.Drawing.Imaging
-Imports Microsoft.VisualBasic.ControlChars
 
 Public Class frmMain
 
