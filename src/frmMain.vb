@@ -103,7 +103,7 @@ Public Class frmMain
 
         '00=0.55
         '20=0.70
-        Redness = (0.55 + (preRed * 0.1499999999999999))
+        Redness = (0.55 + (preRed * 0.15))
 
     End Sub
 
