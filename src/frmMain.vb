@@ -209,9 +209,9 @@ Public Class frmMain
                     AddWatermark(HiResImage)
                 End If
 
-                Dim Rect As New Rectangle
-                Dim x As Graphics
-                Dim Dest As New Rectangle
+                Dim DestRect As Rectangle
+                Dim G As Graphics
+                Dim SourceRect As Rectangle
                 Dim newH, newW As Integer
 
                 ' The preview must cover the whole primary screen in both directions. For a
@@ -235,14 +235,14 @@ Public Class frmMain
                     '##########
                     LoResImage = New Bitmap(newW, newH, Imaging.PixelFormat.Format24bppRgb)
 
-                    x = Graphics.FromImage(LoResImage)
-                    x.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-                    Dest = New Rectangle(0, 0, HiResImage.Width, HiResImage.Height)
-                    Rect = New Rectangle(0, 0, newW, newH)
+                    G = Graphics.FromImage(LoResImage)
+                    G.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                    SourceRect = New Rectangle(0, 0, HiResImage.Width, HiResImage.Height)
+                    DestRect = New Rectangle(0, 0, newW, newH)
 
-                    x.DrawImage(HiResImage, Rect, Dest, GraphicsUnit.Pixel)
+                    G.DrawImage(HiResImage, DestRect, SourceRect, GraphicsUnit.Pixel)
 
-                    x.Dispose()
+                    G.Dispose()
                 Else
                     '##########
                     ' No resizing needed
