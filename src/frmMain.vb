@@ -316,7 +316,7 @@ Public Class frmMain
         Dim currentAttributes As New ImageAttributes
         Dim G As Graphics
         Dim rc As Rectangle
-        Dim SaveImage As Bitmap
+        Dim TonedImage As Bitmap
 
         GetValues()
 
@@ -332,11 +332,11 @@ Public Class frmMain
 
         ' The full-size HiResImage is drawn here, not the preview, so the file keeps its original
         ' pixel dimensions.
-        SaveImage = New Bitmap(HiResImage.Width, HiResImage.Height, Imaging.PixelFormat.Format32bppArgb)
+        TonedImage = New Bitmap(HiResImage.Width, HiResImage.Height, Imaging.PixelFormat.Format32bppArgb)
         currentAttributes.SetColorMatrix(mdlMisc.CreateSepiaMatrix(red * Brightness, green * Brightness, blue * Brightness))
 
         rc = New Rectangle(0, 0, HiResImage.Width, HiResImage.Height)
-        G = Graphics.FromImage(SaveImage)
+        G = Graphics.FromImage(TonedImage)
         G.DrawImage(HiResImage, rc, 0, 0, HiResImage.Width, HiResImage.Height, GraphicsUnit.Pixel, currentAttributes)
         G.Dispose()
         currentAttributes.Dispose()
@@ -359,18 +359,18 @@ Public Class frmMain
             ' Save the bitmap as a JPEG file with quality level 100.
             myEncoderParameter = New EncoderParameter(myEncoder, 100&)
             myEncoderParameters.Param(0) = myEncoderParameter
-            SaveImage.Save(FileName, myImageCodecInfo, myEncoderParameters)
+            TonedImage.Save(FileName, myImageCodecInfo, myEncoderParameters)
 
         ElseIf mdlMisc.strRight(FileName.ToLower, 4) = ".gif" Then
-            SaveImage.Save(FileName, ImageFormat.Gif)
+            TonedImage.Save(FileName, ImageFormat.Gif)
         Else
             ' Nothing is written, so the name is neither shown as saved nor kept for Save.
-            SaveImage.Dispose()
+            TonedImage.Dispose()
             ToolStripStatusLabel1.Text = "Image not saved: the name must end in .jpg, .jpeg or .gif"
             Exit Sub
         End If
 
-        SaveImage.Dispose()
+        TonedImage.Dispose()
 
         mdlGlobals.SaveFilename = FileName
         ToolStripStatusLabel1.Text = "Image Saved"
