@@ -133,9 +133,9 @@ Public Class frmMain
         Label2.Top = Label1.Top
         Label3.Top = Label1.Top
 
-        ' buY is the height left between the toolbar and the labels, less 20. The picture is
+        ' maxhgt is the height left between the toolbar and the labels, less 20. The picture is
         ' offset 10 below the toolbar, which leaves about 10 pixels above and below it.
-        Dim buY As Integer = Label1.Top - (ToolStrip1.Top + ToolStrip1.Height) - 20
+        Dim maxhgt As Integer = Label1.Top - (ToolStrip1.Top + ToolStrip1.Height) - 20
 
         ' Resize fires before any photo is loaded, while LoResImage is Nothing. From here on,
         ' errors are skipped instead of raised.
@@ -145,7 +145,7 @@ Public Class frmMain
         Dim maxwid As Integer = Me.ClientRectangle.Width - 20
         Dim wid As Integer
 
-        hgt = buY
+        hgt = maxhgt
         wid = hgt * (LoResImage.Width / LoResImage.Height)
 
         ' The height is fitted first, then capped by the client width less 20, with the height
@@ -156,7 +156,7 @@ Public Class frmMain
         End If
 
         PictureBox1.Left = (Me.ClientRectangle.Width - wid) / 2
-        PictureBox1.Top = ((buY - hgt) / 2) + ToolStrip1.Top + ToolStrip1.Height + 10
+        PictureBox1.Top = ((maxhgt - hgt) / 2) + ToolStrip1.Top + ToolStrip1.Height + 10
         PictureBox1.Width = wid
         PictureBox1.Height = hgt
 
